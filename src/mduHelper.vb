@@ -31,9 +31,9 @@ Module mduHelper
     End Function
 
     Public Sub WriteToLog(ByVal s As String)
-        ' The relative path resolves against the current working directory. The file is created if
-        ' missing.
-        File.AppendAllText("chat_log.txt", s)
+        ' Writes to ChatLogPath while ChatLogging is on. A relative path resolves against the current
+        ' working directory. The file is created if missing.
+        If My.Settings.ChatLogging Then File.AppendAllText(My.Settings.ChatLogPath, s)
     End Sub
 
     ''' <summary>
