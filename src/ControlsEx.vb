@@ -420,9 +420,9 @@ Public Class TextBoxEx
                         Dim i As Integer = InStrRev(Text, " ", SelectionStart)
                         If i > 0 Then
                             Text = Text.Remove(i - 1, SelectionStart - i + 1)
-                            ' Assigning Text resets the caret, so it is placed again after the
-                            ' removal.
-                            SelectionStart = i
+                            ' Assigning Text resets the caret, so it is placed again where the
+                            ' removal began.
+                            SelectionStart = i - 1
                         ElseIf i = 0 Then
                             Text = Text.Remove(0, SelectionStart)
                             SelectionStart = 0

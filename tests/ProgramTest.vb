@@ -47,7 +47,7 @@ Public MustInherit Class ProgramTest
     ''' Raises a control's protected On... method, as Windows Forms does for real input.
     ''' </summary>
     Protected Shared Sub Raise(target As Control, method As String, e As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {e})
+        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {e})
     End Sub
 
     Protected Shared Sub Click(target As Control)
