@@ -36,6 +36,10 @@ Public Class DialogTests
         Assert.Equal({"Ann", "Robo", "sk-1"}, {Settings.MyName, Settings.AIName, Settings.ApiKey})
         Assert.Equal("Ann", Main.btnProfile.Text)
         Assert.Equal(New Size(5, 3), Main.btnProfile.Icon.Size)
+
+        Settings.Reload()
+        Assert.Equal({"Ann", "sk-1", "https://api.openai.com"}, {Settings.MyName, Settings.ApiKey, Settings.baseUrl})
+        Assert.Equal(Color.Gray, Settings.BackColor)
     End Sub
 
     <Fact>
