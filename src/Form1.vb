@@ -615,9 +615,10 @@ tryagain:
                 currentMessage.Message = ""
                 GoTo tryagain
             Else
-                ' Any other mismatch, such as an error message, replaces the streamed bubble text
-                ' with the returned string.
-                currentMessage.Message = gpt
+                ' Any other mismatch, such as an error message or a reply that was masked while it
+                ' streamed, replaces the bubble text with the returned string, censored when
+                ' CensorInbound is set.
+                currentMessage.Message = If(My.Settings.CensorInbound, xxx.CensorText(gpt), gpt)
             End If
             mduHelper.WriteToLog(gpt, True)
             currentMessage = Nothing

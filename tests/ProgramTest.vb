@@ -101,6 +101,15 @@ Public MustInherit Class ProgramTest
         Return True
     End Function
 
+    ''' <summary>
+    ''' Asks, then pumps messages until the request is over.
+    ''' </summary>
+    Protected Shared Sub AskAndWait(text As String)
+        Dim locked = GetType(Form1).GetField("sendLocked", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Ask(text)
+        Assert.True(WaitFor(Function() Not CBool(locked.GetValue(Main))))
+    End Sub
+
     Protected Shared Function Bubbles() As List(Of String)
         Return Main.ChatBox1.Controls.Cast(Of ChatBoxMessage).Select(Function(m) m.Message).ToList()
     End Function
