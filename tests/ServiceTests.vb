@@ -38,11 +38,11 @@ Public Class ServiceTests
         Settings.ApiKey = StandInService.Key
         Settings.baseUrl = service.BaseUrl
         Settings.GPTModel = "model-x"
-        Main.Show()
     End Sub
 
     <Fact>
     Public Sub PromptStreamsTheReplyIntoANewConversation()
+        Main.Show()
         AskAndWait("Hello there")
 
         Assert.Equal({"Hello there", "You said: Hello there (2 messages, model model-x)"}, Bubbles())
@@ -54,6 +54,7 @@ Public Class ServiceTests
 
     <Fact>
     Public Sub SecondPromptSendsTheWholeConversation()
+        Main.Show()
         AskAndWait("One")
         AskAndWait("Two")
         Assert.Equal("You said: Two (4 messages, model model-x)", Bubbles().Last())
@@ -63,7 +64,7 @@ Public Class ServiceTests
     <Fact>
     Public Sub WrongKeyShowsTheServiceError()
         Settings.ApiKey = "sk-wrong"
-        Main.bot = Nothing
+        Main.Show()
         AskAndWait("Hello")
         Assert.Equal("Response status code does not indicate success: 401 (Unauthorized).", Bubbles().Last())
         Assert.Equal({"system"}, Main.bot.GetConversation("Hello").Messages.Select(Function(m) m.Role))
@@ -73,13 +74,15 @@ Public Class ServiceTests
     Public Sub CensoredReplyStaysMaskedOnceComplete()
         Settings.RestrictOutbound = False
         Settings.CensorInbound = True
-        Main.xxx = New Censor(New List(Of String) From {"darn"})
+        Settings.Bad_words.Add("darn")
+        Main.Show()
         AskAndWait("darn it")
         Assert.Equal("You said: **** it (2 messages, model model-x)", Bubbles().Last())
     End Sub
 
     <Fact>
     Public Sub ConversationsComeBackAfterARestart()
+        Main.Show()
         AskAndWait("Keep me")
         Main.Close()
         cgpt.My.MyProject.Forms.Form1 = Nothing

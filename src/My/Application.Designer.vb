@@ -1,10 +1,6 @@
 Namespace My
 
-    'NOTE: This file is auto-generated; do not modify it directly.  To make changes,
-    ' or if you encounter build errors in this file, go to the Project Designer
-    ' (go to Project Properties or double-click the My Project node in
-    ' Solution Explorer), and make changes on the Application tab.
-    '
+    ' Starts Form1 as the main form, saves My.Settings on exit and ends when Form1 closes.
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
