@@ -25,7 +25,7 @@ Public Class Form1
     ''' -1 when that action ends. Sub-items 0 (trash) and 1 (rename) show while idle, and 2 (deny)
     ''' and 3 (confirm) show while an action waits.
     ''' </summary>
-    Private _converstationInAction As Integer
+    Private _converstationInAction As Integer = -1
     Private _convoIndex As Integer = -1
 
 
@@ -273,9 +273,8 @@ Public Class Form1
                 .SubItems(1).Visible = True
                 .SubItems(2).Visible = False
                 .SubItems(3).Visible = False
+                .displaytext = Nothing
             End If
-
-            .displaytext = Nothing
         End With
         _converstationInAction = -1
 
@@ -323,6 +322,7 @@ Public Class Form1
                 ' under the new label as its ID.
                 Dim entity = bot.GetConversation(.Tag.id)
                 .Text = e.Label
+                .DisplayText = Nothing
                 bot.RemoveConversation(.Tag.id)
                 entity.Id = e.Label
                 bot.SetConversation(e.Label, entity)
@@ -346,8 +346,7 @@ Public Class Form1
             ' sub-items.
             If _converstationInAction <> -1 Then
                 With CType(flowConversations.Controls(_converstationInAction), PushButtonEx)
-                    .CancelEdit()
-                    .DisplayText = Nothing
+                    If .InEdit Then .CancelEdit() Else .DisplayText = Nothing
                     .SubItems(0).Visible = True
                     .SubItems(1).Visible = True
                     .SubItems(2).Visible = False

@@ -49,6 +49,27 @@ Public Class SidebarTests
     End Sub
 
     <Fact>
+    Public Sub UntitledConversationsShowTheirNameAfterRenameOrCancel()
+        Click(Main.btnClear)
+        ClickSubItem(Main.btnClear, 1)
+        Main.btnNewConvo.PerformClick()
+        Main.btnNewConvo.PerformClick()
+        Main.btnNewConvo.PerformClick()
+        ClickSubItem(Button(0), 1)
+        Button(0).txtEdit.Text = "Art"
+        ClickSubItem(Button(0), 2)
+        ClickSubItem(Button(1), 1)
+        Button(1).txtEdit.Text = "Math"
+        Press(Button(1).txtEdit, Keys.Enter)
+        ClickSubItem(Button(2), 1)
+        Button(2).txtEdit.Text = "Music"
+        Click(Button(0))
+
+        Assert.Equal({"New Conversation", "Math", "New Conversation (2)"},
+                     Main.flowConversations.Controls.Cast(Of PushButtonEx).Select(Function(b) If(String.IsNullOrEmpty(b.DisplayText), b.Text, b.DisplayText)))
+    End Sub
+
+    <Fact>
     Public Sub DeleteAsksForATitledConversationOnly()
         ClickSubItem(Button(0), 0)
         Assert.Equal("Delete 'Dogs'?", Button(0).DisplayText)

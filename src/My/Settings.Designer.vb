@@ -42,8 +42,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("System.Drawing.Font, System.Drawing, Version=4.0.0.0, Culture=neutral, PublicK"& _ 
-            "eyToken=b03f5f7f11d50a3a")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Segoe UI, 8.25pt")>  _
         Public Property TimestampFont() As Global.System.Drawing.Font
             Get
                 Return CType(Me("TimestampFont"),Global.System.Drawing.Font)
@@ -55,8 +54,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("System.Drawing.Font, System.Drawing, Version=4.0.0.0, Culture=neutral, PublicK"& _ 
-            "eyToken=b03f5f7f11d50a3a")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Segoe UI, 12pt")>  _
         Public Property MessageFont() As Global.System.Drawing.Font
             Get
                 Return CType(Me("MessageFont"),Global.System.Drawing.Font)
