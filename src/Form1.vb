@@ -60,6 +60,7 @@ Public Class Form1
                                                           ' Set on the field, not the property, so the chat
                                                           ' box is not cleared or reloaded here.
                                                           _convoIndex = -1
+                                                          _converstationInAction = -1
                                                           .SubItems(0).Visible = False
                                                           .SubItems(1).Visible = False
                                                           .DisplayText = Nothing

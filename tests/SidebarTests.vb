@@ -91,10 +91,14 @@ Public Class SidebarTests
         Assert.Equal("Confirm Clear", Main.btnClear.DisplayText)
         ClickSubItem(Main.btnClear, 0)
         Assert.Equal(2, Sidebar().Count)
+        ClickSubItem(Button(1), 0)
         Click(Main.btnClear)
         ClickSubItem(Main.btnClear, 1)
         Assert.Empty(Sidebar())
         Assert.Empty(Main.bot.Conversations)
+
+        Main.btnNewConvo.PerformClick()
+        Assert.Equal("New Conversation", Button(0).DisplayText)
     End Sub
 
     <Fact>
