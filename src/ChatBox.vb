@@ -56,7 +56,7 @@ Public Class ChatBox
     End Sub
 
     Public Sub Clear()
-        For Each ctl In Controls
+        For Each ctl In Controls.Cast(Of Control).ToList()
             ctl.dispose()
         Next
         Controls.Clear()

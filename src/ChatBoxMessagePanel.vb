@@ -30,7 +30,7 @@ Partial Public Class ChatBoxMessagePanel
     Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
         MyBase.OnTextChanged(e)
         ' Assigning exactly ". . . " starts the dot animation; any other assignment stops it.
-        If Text = ". . . " Then
+        If MyBase.Text = ". . . " Then
             Timer1.Enabled = True
 
         ElseIf _overrideText IsNot Nothing Then  'We are running the hey wait animation
@@ -107,12 +107,12 @@ Partial Public Class ChatBoxMessagePanel
 
     End Sub
     ''' <summary>
-    ''' Shared by every instance, so all panels paint with the brush built by the latest ForeColor
-    ''' change.
+    ''' Each panel paints with its own brush, built again by every ForeColor change.
     ''' </summary>
-    Public Shared ForeGroundBrush As SolidBrush
+    Public ForeGroundBrush As SolidBrush
     Protected Overrides Sub OnForeColorChanged(e As EventArgs)
         MyBase.OnForeColorChanged(e)
+        If ForeGroundBrush IsNot Nothing Then ForeGroundBrush.Dispose()
         ForeGroundBrush = New SolidBrush(MyBase.ForeColor)
     End Sub
 

@@ -302,6 +302,7 @@ Public Class RoundedRect
                     e.Graphics.DrawImage(b, New Point(0, 0))
                 End Using
             End If
+            graphicPath.Dispose()
         End If
 
         If imageBack IsNot Nothing Then
@@ -329,11 +330,10 @@ Public Class RoundedRect
         End Get
     End Property
     ''' <summary>
-    ''' Only Right and Bottom are subtracted from the size. Padding(5,5,5,5) on 100x40 gives a
-    ''' rectangle at (5,5) sized 95x35.
+    ''' Padding(5,5,5,5) on 100x40 gives a rectangle at (5,5) sized 90x30.
     ''' </summary>
     Private Shared Function GetClientRectangle(r As Rectangle, p As Padding) As Rectangle
-        Return New Rectangle(r.X + p.Left, r.Y + p.Top, r.Width - p.Right, r.Height - p.Bottom)
+        Return New Rectangle(r.X + p.Left, r.Y + p.Top, r.Width - p.Horizontal, r.Height - p.Vertical)
     End Function
     ''' <summary>
     ''' Paints a soft shadow into bDest by stroking the path with pens that narrow from radius down

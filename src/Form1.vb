@@ -52,7 +52,7 @@ Public Class Form1
                                                       With CType(sender, PushButtonExtra).ParentButton
                                                           If bot IsNot Nothing Then
                                                               bot.ClearConversations()
-                                                              For Each x In flowConversations.Controls
+                                                              For Each x In flowConversations.Controls.Cast(Of Control).ToList()
                                                                   x.dispose()
                                                               Next
                                                           End If
@@ -253,13 +253,15 @@ Public Class Form1
                 .displaytext = Nothing
             Else
                 bot.RemoveConversation(.Tag.id)
+                Dim removed = flowConversations.Controls.IndexOf(sender.parentbutton)
                 flowConversations.Controls.Remove(sender.parentbutton)
-                ' Reassigning the property to itself reruns the setter after the removal. It
+                ' Reassigning the property reruns the setter after the removal, one lower when the
+                ' removed button was above the selection so that it stays selected. It
                 ' clears the selection of the old index if still in range, clamps to the new count
                 ' and reloads the chat box. With three conversations and index 2 selected,
                 ' removing one leaves a count of 2, so the index becomes 1; removing the last one
                 ' leaves -1 and an empty chat box.
-                ConvoIndex = ConvoIndex
+                ConvoIndex = If(removed < ConvoIndex, ConvoIndex - 1, ConvoIndex)
                 .Dispose()
             End If
         End With
@@ -298,10 +300,11 @@ Public Class Form1
             If .text = "" Then
                 _converstationInAction = -1
                 bot.RemoveConversation(.Tag.id)
+                Dim removed = flowConversations.Controls.IndexOf(sender.parentbutton)
                 flowConversations.Controls.Remove(sender.parentbutton)
-                ' Same self-assignment as in Conversation_ActionConfirm. It must follow
+                ' Same assignment as in Conversation_ActionConfirm. It must follow
                 ' Controls.Remove so the clamp sees the reduced count.
-                ConvoIndex = ConvoIndex
+                ConvoIndex = If(removed < ConvoIndex, ConvoIndex - 1, ConvoIndex)
                 .Dispose()
             Else
                 .displaytext = "Delete '" & .text & "'?"

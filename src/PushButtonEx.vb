@@ -198,8 +198,8 @@ Public Class PushButtonEx
                     vitems = SubItems.Where(Function(a) a.Visible)
                 End If
                 ' Width reserved for the sub-icons, n * 20 + (n - 1) * 4. For example, 3 visible
-                ' items reserve 68 px.
-                subitemsize = vitems.Count * PushButtonExtra.IconSize.Width + (vitems.Count - 1) * subItemSpacing
+                ' items reserve 68 px, and none reserve 0.
+                subitemsize = Math.Max(0, vitems.Count * PushButtonExtra.IconSize.Width + (vitems.Count - 1) * subItemSpacing)
             End If
             If _icon IsNot Nothing Then
                 ' The text starts 5 px right of the icon. For example, a width of 194 with a 32 px
@@ -308,8 +308,8 @@ Public Class PushButtonEx
     Sub EndEdit()
         Dim args As New LabelEditEventArgs(0, txtEdit.Text)
         RaiseEvent AfterLabelEdit(Me, args)
-        ' A handler may replace args.Label, and whatever it leaves becomes the new Text.
-        Text = args.Label
+        ' A handler may set CancelEdit to keep the old Text; otherwise the typed label becomes it.
+        If Not args.CancelEdit Then Text = args.Label
         tableEdit.Visible = False
         InEdit = False
     End Sub

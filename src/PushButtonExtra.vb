@@ -107,9 +107,10 @@ Public Class PushButtonExtra
             ' Shrinks the 20x20 slot to a 16x16 image offset 2 px from p.
             fr.Inflate(-2, -2)
             Dim colours = New System.Drawing.Imaging.ColorMatrix(cm)
-            Dim attribs = New System.Drawing.Imaging.ImageAttributes
-            attribs.SetColorMatrix(colours, System.Drawing.Imaging.ColorMatrixFlag.Default, System.Drawing.Imaging.ColorAdjustType.Bitmap)
-            e.DrawImage(Icon, fr, 0, 0, Icon.Width, Icon.Height, GraphicsUnit.Pixel, attribs)
+            Using attribs = New System.Drawing.Imaging.ImageAttributes
+                attribs.SetColorMatrix(colours, System.Drawing.Imaging.ColorMatrixFlag.Default, System.Drawing.Imaging.ColorAdjustType.Bitmap)
+                e.DrawImage(Icon, fr, 0, 0, Icon.Width, Icon.Height, GraphicsUnit.Pixel, attribs)
+            End Using
         End If
     End Sub
 

@@ -165,7 +165,14 @@ Public Class frmSetup
             f.Filter = "Image Files|*.bmp;*.png;*.jpg;*.jpeg|All Files|*.*"
             Select Case f.ShowDialog(Me)
                 Case DialogResult.OK, DialogResult.Yes
-                    PictureBox1.BackgroundImage = Drawing.Image.FromFile(f.FileName)
+                    Try
+                        ' Read into memory, so the file is not held open while the image is in use.
+                        PictureBox1.BackgroundImage = Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(f.FileName)))
+                    Catch
+                        ' A file that is not a picture keeps the current avatar.
+                        MsgBox("That file is not a picture.", MsgBoxStyle.Exclamation, "Avatar")
+                        Exit Sub
+                    End Try
                     ' Tag only needs to be non-Nothing here. The image itself is encoded when Next
                     ' is clicked.
                     PictureBox1.Tag = f.FileName

@@ -59,6 +59,18 @@ Public Class AskTests
     End Sub
 
     <Fact>
+    Public Sub WaitingDotsGiveWayToTheNextText()
+        Main.Show()
+        Ask("hello")
+        Dim bubble = Main.ChatBox1.Controls.Cast(Of ChatBoxMessage).Last()
+        bubble.Message = ". . . "
+        Assert.True(WaitFor(Function() bubble.Message = ". . "))
+        Assert.True(WaitFor(Function() bubble.Message = ". . . "))
+        bubble.Message = "Here it is"
+        Assert.Equal("Here it is", bubble.Message)
+    End Sub
+
+    <Fact>
     Public Sub CopyButtonCopiesTheMessage()
         Main.Show()
         Ask("copy me")

@@ -1,3 +1,5 @@
+Imports System.IO
+
 Public Class DialogTests
     Inherits ProgramTest
 
@@ -40,6 +42,47 @@ Public Class DialogTests
         Settings.Reload()
         Assert.Equal({"Ann", "sk-1", "https://api.openai.com"}, {Settings.MyName, Settings.ApiKey, Settings.baseUrl})
         Assert.Equal(Color.Gray, Settings.BackColor)
+    End Sub
+
+    <Fact>
+    Public Sub SetupBrowseTakesAPictureAndWarnsOfOtherFiles()
+        File.WriteAllText("notes.txt", "not a picture")
+        Using picture As New Bitmap(5, 3)
+            picture.Save("face.png", Imaging.ImageFormat.Png)
+        End Using
+        Main.Show()
+        Dim warned = False, afterNotes As Image = Nothing, before As Image = Nothing
+        OnDialog(Of frmSetup)(
+            Sub(f)
+                f.txtAnswer.Text = "Ann"
+                f.btnNext.PerformClick()
+                before = f.PictureBox1.BackgroundImage
+                OnDialog(Of Form)(Sub(box)
+                                      warned = True
+                                      box.Close()
+                                  End Sub, "Avatar")
+                Browse(f, "notes.txt")
+                afterNotes = f.PictureBox1.BackgroundImage
+                Browse(f, "face.png")
+                f.btnNext.PerformClick()
+                f.Close()
+            End Sub)
+        ClickSubItem(Main.btnProfile, 0)
+
+        Assert.True(warned)
+        Assert.Same(before, afterNotes)
+        Assert.Equal(New Size(5, 3), mduHelper.GetImageFromString(Settings.Avatar).Size)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks Browse in Setup and opens fileName from the working directory in the file dialog.
+    ''' </summary>
+    Private Shared Sub Browse(setup As frmSetup, fileName As String)
+        OnDialog(Of Form)(Sub(d)
+                              d.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                              d.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                          End Sub, "Open")
+        setup.btnBrowse.PerformClick()
     End Sub
 
     <Fact>
@@ -100,6 +143,27 @@ Public Class DialogTests
         Assert.Equal(SystemColors.ControlText, Settings.MessageColor)
         Assert.Equal(SystemColors.Control, Main.BackColor)
         Assert.All(Main.ChatBox1.Controls.Cast(Of ChatBoxMessage), Sub(m) Assert.Equal(12.0F, m.MessageFont.Size))
+    End Sub
+
+    <Fact>
+    Public Sub CustomizeClosedWithoutSaveLeavesTheMessagesAsTheyWere()
+        Main.Show()
+        Ask("hello")
+        OnDialog(Of frmCustomize)(
+            Sub(f)
+                f.lblMessageForecolor.BackColor = Color.Red
+                Raise(f.lblMessageBackcolor, "OnMouseClick", New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0))
+                f.Close()
+            End Sub)
+        Raise(Main.picCustomize, "OnClick", EventArgs.Empty)
+
+        Dim text = Main.ChatBox1.Controls.Cast(Of ChatBoxMessage).First().pnlMessage
+        Using shot As New Bitmap(text.Width, text.Height)
+            text.DrawToBitmap(shot, New Rectangle(Point.Empty, text.Size))
+            Dim reddish = From x In Enumerable.Range(0, shot.Width), y In Enumerable.Range(0, shot.Height)
+                          Let p = shot.GetPixel(x, y) Where p.R - p.G > 100
+            Assert.Empty(reddish)
+        End Using
     End Sub
 
     <Fact>

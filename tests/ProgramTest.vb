@@ -75,12 +75,13 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>
-    ''' Runs action on the first dialog of type T that opens, inside its modal loop.
+    ''' Runs action on the first dialog of type T (and with the given caption) that opens, inside
+    ''' its modal loop.
     ''' </summary>
-    Protected Shared Sub OnDialog(Of T As Form)(action As Action(Of T))
+    Protected Shared Sub OnDialog(Of T As Form)(action As Action(Of T), Optional caption As String = Nothing)
         Dim handler As EventHandler = Nothing
         handler = Sub()
-                      Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                      Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(d) caption Is Nothing OrElse d.Text = caption)
                       If dialog Is Nothing OrElse Not dialog.Visible Then Return
                       RemoveHandler Application.Idle, handler
                       action(dialog)

@@ -26,9 +26,12 @@ Public Class SidebarTests
 
     <Fact>
     Public Sub ClickLoadsTheConversation()
+        Ask("test")
+        Dim shown = Main.ChatBox1.Controls.Cast(Of Control).ToList()
         Click(Button(0))
         Assert.False(Main.pnlHome.Visible)
         Assert.Equal({"Woof?"}, Bubbles())
+        Assert.All(shown, Sub(c) Assert.True(c.IsDisposed))
     End Sub
 
     <Fact>
@@ -70,19 +73,23 @@ Public Class SidebarTests
     End Sub
 
     <Fact>
-    Public Sub DeleteAsksForATitledConversationOnly()
+    Public Sub DeleteAsksForATitledConversationOnlyAndKeepsTheSelection()
+        Main.btnNewConvo.PerformClick()
+        Main.btnNewConvo.PerformClick()
+        Main.btnNewConvo.PerformClick()
+        Click(Button(3))
         ClickSubItem(Button(0), 0)
         Assert.Equal("Delete 'Dogs'?", Button(0).DisplayText)
         ClickSubItem(Button(0), 2)
-        Assert.Equal({"Dogs", "Cats"}, Sidebar())
+        Assert.Equal({"Dogs", "Cats", "", "", ""}, Sidebar())
         ClickSubItem(Button(0), 0)
         ClickSubItem(Button(0), 3)
-        Assert.Equal({"Cats"}, Sidebar())
+        Assert.Equal({"Cats", "", "", ""}, Sidebar())
 
-        Main.btnNewConvo.PerformClick()
         ClickSubItem(Button(1), 0)
-        Assert.Equal({"Cats"}, Sidebar())
-        Assert.Equal({"Cats"}, Main.bot.Conversations.Select(Function(c) c.Id))
+        Assert.Equal({"Cats", "", ""}, Sidebar())
+        Assert.Equal({"Cats", "New Conversation (1)", "New Conversation (2)"}, Main.bot.Conversations.Select(Function(c) c.Id))
+        Assert.Equal({False, True, False}, Main.flowConversations.Controls.Cast(Of PushButtonEx).Select(Function(b) b.IsSelected))
     End Sub
 
     <Fact>
