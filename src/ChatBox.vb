@@ -68,7 +68,7 @@ Public Class ChatBox
         For Each m In c.Messages
             If m.Role = "system" And DisplaySystemMessages = False Then Continue For
             Dim isFromAssistant = (m.Role = "assistant")
-            AddMessage(New ChatBoxMessage(If(isFromAssistant, Form1.useCPTName, Form1.useMyName), If(isFromAssistant, My.Resources.ChatGPT, Form1.useMyAvatar), Nothing, m.Content, My.Settings.TimestampFont, My.Settings.BackColor, My.Settings.TimestampColor, My.Settings.MessageFont, My.Settings.MessageColor))
+            AddMessage(New ChatBoxMessage(If(isFromAssistant, Form1.useAIName, Form1.useMyName), If(isFromAssistant, My.Resources.ChatGPT, Form1.useMyAvatar), Nothing, m.Content, My.Settings.TimestampFont, My.Settings.BackColor, My.Settings.TimestampColor, My.Settings.MessageFont, My.Settings.MessageColor))
         Next
         ' Only the ends carry times: the first gets Created and the last gets Updated; a single
         ' message shows only Created.

@@ -3,10 +3,10 @@ Imports cgpt.ChatGPT.Net.DTO.ChatGPT
 
 Public Class Form1
     Friend bot As ChatGPT.Net.ChatGpt
-    Friend xxx As Censor = New Censor(My.Settings.Bad_words.Cast(Of Object).Select(Function(a) CStr(a)).ToList)
+    Friend wordFilter As Censor = New Censor(My.Settings.Bad_words.Cast(Of Object).Select(Function(a) CStr(a)).ToList)
 
     Friend useMyName As String = "Me"
-    Friend useCPTName As String = "ChatGPT"
+    Friend useAIName As String = "ChatGPT"
     Friend useMyAvatar As Image = My.Resources.Sample_User_Icon
 
     ''' <summary>
@@ -19,13 +19,13 @@ Public Class Form1
     ''' </summary>
     Dim sendLocked As Boolean = False
 
-    Private _ComboIndex As Integer = -1
+    Private _historyIndex As Integer = -1
     ''' <summary>
     ''' Index in flowConversations of the button with a pending rename or delete; handlers set it to
     ''' -1 when that action ends. Sub-items 0 (trash) and 1 (rename) show while idle, and 2 (deny)
     ''' and 3 (confirm) show while an action waits.
     ''' </summary>
-    Private _converstationInAction As Integer = -1
+    Private _conversationInAction As Integer = -1
     Private _convoIndex As Integer = -1
 
 
@@ -60,7 +60,7 @@ Public Class Form1
                                                           ' Set on the field, not the property, so the chat
                                                           ' box is not cleared or reloaded here.
                                                           _convoIndex = -1
-                                                          _converstationInAction = -1
+                                                          _conversationInAction = -1
                                                           .SubItems(0).Visible = False
                                                           .SubItems(1).Visible = False
                                                           .DisplayText = Nothing
@@ -98,9 +98,9 @@ Public Class Form1
             useMyName = "Me"
         End If
         If Not String.IsNullOrEmpty(My.Settings.AIName) Then
-            useCPTName = My.Settings.AIName
+            useAIName = My.Settings.AIName
         Else
-            useCPTName = "ChatGPT"
+            useAIName = "ChatGPT"
         End If
         If Not String.IsNullOrEmpty(My.Settings.Avatar) Then
             useMyAvatar = mduHelper.GetImageFromString(My.Settings.Avatar)
@@ -168,7 +168,7 @@ Public Class Form1
         ' A bubble is created only if none is open. When CensorInbound is set, each chunk is
         ' censored before it is appended.
         If currentMessage Is Nothing Then
-            currentMessage = ChatBox1.AddMessage(New ChatBoxMessage(useCPTName, My.Resources.ChatGPT, Now,
+            currentMessage = ChatBox1.AddMessage(New ChatBoxMessage(useAIName, My.Resources.ChatGPT, Now,
                                         "",
                                         My.Settings.TimestampFont,
                                         My.Settings.BackColor,
@@ -177,7 +177,7 @@ Public Class Form1
                                         My.Settings.MessageColor))
         End If
         If My.Settings.CensorInbound Then
-            s = xxx.CensorText(s)
+            s = wordFilter.CensorText(s)
         End If
         currentMessage.Message += s
     End Sub
@@ -246,7 +246,7 @@ Public Class Form1
     Private Sub Conversation_ActionConfirm(sender As Object, e As EventArgs)
         ' Reset before the setter runs at the ConvoIndex line, so the setter does not try to
         ' cancel an action on a button that has just been taken out of the list.
-        _converstationInAction = -1
+        _conversationInAction = -1
         With sender.parentbutton
             If .inedit Then
                 .EndEdit()
@@ -279,7 +279,7 @@ Public Class Form1
                 .displaytext = Nothing
             End If
         End With
-        _converstationInAction = -1
+        _conversationInAction = -1
 
     End Sub
     Private Sub Conversation_StartEdit(sender As Object, e As EventArgs)
@@ -291,14 +291,14 @@ Public Class Form1
             .SubItems(3).Visible = True
         End With
         ' Recorded so that selecting another conversation cancels this rename.
-        _converstationInAction = flowConversations.Controls.IndexOf(sender.parentbutton)
+        _conversationInAction = flowConversations.Controls.IndexOf(sender.parentbutton)
 
     End Sub
     Private Sub Conversation_Trash(sender As Object, e As EventArgs)
         With sender.parentbutton
             ' Untitled conversations are deleted at once; titled ones ask for confirmation first.
             If .text = "" Then
-                _converstationInAction = -1
+                _conversationInAction = -1
                 bot.RemoveConversation(.Tag.id)
                 Dim removed = flowConversations.Controls.IndexOf(sender.parentbutton)
                 flowConversations.Controls.Remove(sender.parentbutton)
@@ -312,7 +312,7 @@ Public Class Form1
                 .SubItems(1).Visible = False
                 .SubItems(2).Visible = True
                 .SubItems(3).Visible = True
-                _converstationInAction = flowConversations.Controls.IndexOf(sender.parentbutton)
+                _conversationInAction = flowConversations.Controls.IndexOf(sender.parentbutton)
             End If
         End With
 
@@ -336,7 +336,7 @@ Public Class Form1
         sender.SubItems(1).Visible = True
         sender.SubItems(2).Visible = False
         sender.SubItems(3).Visible = False
-        _converstationInAction = -1
+        _conversationInAction = -1
     End Sub
 
 
@@ -348,15 +348,15 @@ Public Class Form1
 
             ' Switching conversations abandons any pending rename or delete and restores the idle
             ' sub-items.
-            If _converstationInAction <> -1 Then
-                With CType(flowConversations.Controls(_converstationInAction), PushButtonEx)
+            If _conversationInAction <> -1 Then
+                With CType(flowConversations.Controls(_conversationInAction), PushButtonEx)
                     If .InEdit Then .CancelEdit() Else .DisplayText = Nothing
                     .SubItems(0).Visible = True
                     .SubItems(1).Visible = True
                     .SubItems(2).Visible = False
                     .SubItems(3).Visible = False
                 End With
-                _converstationInAction = -1
+                _conversationInAction = -1
 
             End If
 
@@ -452,12 +452,12 @@ Public Class Form1
 
 
         pnlMenu.Visible = False
-        Using onion As New frmSettings
-            Select Case onion.ShowDialog(Me)
+        Using settingsDialog As New frmSettings
+            Select Case settingsDialog.ShowDialog(Me)
                 Case DialogResult.Yes, DialogResult.OK
                     ' Rebuilt so a changed bad-word list applies at once; the instance built at
                     ' startup keeps the old list.
-                    xxx = New Censor(My.Settings.Bad_words.Cast(Of Object).Select(Function(a) CType(a, String)).ToList)
+                    wordFilter = New Censor(My.Settings.Bad_words.Cast(Of Object).Select(Function(a) CType(a, String)).ToList)
             End Select
         End Using
 
@@ -465,9 +465,9 @@ Public Class Form1
 
     Private Sub EditSettings(sender As Object, e As MouseEventArgs)
         pnlMenu.Visible = False
-        Using center As New frmSetup
+        Using setupDialog As New frmSetup
 
-            Select Case center.ShowDialog(Me)
+            Select Case setupDialog.ShowDialog(Me)
                 Case DialogResult.Yes, DialogResult.OK
                     RefreshUser()
             End Select
@@ -534,10 +534,10 @@ Public Class Form1
         Dim convID As String
         Dim gpt As String
 
-        If My.Settings.RestrictOutbound AndAlso xxx.TextContainsProfanity(txt) Then
+        If My.Settings.RestrictOutbound AndAlso wordFilter.TextContainsProfanity(txt) Then
             Dim s = "Sorry, can't use that language"
             mduHelper.WriteToLog(s, True)
-            ChatBox1.AddMessage(New ChatBoxMessage(useCPTName, My.Resources.ChatGPT, Now,
+            ChatBox1.AddMessage(New ChatBoxMessage(useAIName, My.Resources.ChatGPT, Now,
                                         s,
                                         My.Settings.TimestampFont,
                                         My.Settings.BackColor,
@@ -560,7 +560,7 @@ Public Class Form1
                 Dim response = "Sorry, there was a problem with your API key. See the administrator to fix this problem."
 
                 mduHelper.WriteToLog(response, True)
-                ChatBox1.AddMessage(New ChatBoxMessage(useCPTName, My.Resources.ChatGPT, Now,
+                ChatBox1.AddMessage(New ChatBoxMessage(useAIName, My.Resources.ChatGPT, Now,
                                         response,
                                         My.Settings.TimestampFont,
                                         My.Settings.BackColor, My.Settings.TimestampColor, My.Settings.MessageFont, My.Settings.MessageColor))
@@ -574,7 +574,7 @@ Public Class Form1
         ' conversation. It is only reached once a bot exists.
         If txt = "test" Then
             gpt = "This is a test that did not get processed"
-            currentMessage = ChatBox1.AddMessage(New ChatBoxMessage(useCPTName, My.Resources.ChatGPT, Now,
+            currentMessage = ChatBox1.AddMessage(New ChatBoxMessage(useAIName, My.Resources.ChatGPT, Now,
                                         gpt,
                                         My.Settings.TimestampFont,
                                         My.Settings.BackColor,
@@ -599,7 +599,7 @@ Public Class Form1
             convID = flowConversations.Controls(_convoIndex).Tag.id
             ' Created empty before streaming so IncomingMessage appends to it rather than adding a
             ' new bubble.
-            currentMessage = ChatBox1.AddMessage(New ChatBoxMessage(useCPTName, My.Resources.ChatGPT, Now,
+            currentMessage = ChatBox1.AddMessage(New ChatBoxMessage(useAIName, My.Resources.ChatGPT, Now,
                                         "",
                                         My.Settings.TimestampFont,
                                         My.Settings.BackColor,
@@ -621,7 +621,7 @@ tryagain:
                 ' Any other mismatch, such as an error message or a reply that was masked while it
                 ' streamed, replaces the bubble text with the returned string, censored when
                 ' CensorInbound is set.
-                currentMessage.Message = If(My.Settings.CensorInbound, xxx.CensorText(gpt), gpt)
+                currentMessage.Message = If(My.Settings.CensorInbound, wordFilter.CensorText(gpt), gpt)
             End If
             mduHelper.WriteToLog(gpt, True)
             currentMessage = Nothing
@@ -635,26 +635,26 @@ tryagain:
     Private Async Sub txtAsk_KeyDown(sender As Object, e As KeyEventArgs) Handles txtAsk.KeyDown
         Select Case e.KeyCode
             Case Keys.Down
-                _ComboIndex += 1
-                If _ComboIndex > txtAsk.AutoCompleteCustomSource.Count - 1 Then
-                    _ComboIndex = -1
+                _historyIndex += 1
+                If _historyIndex > txtAsk.AutoCompleteCustomSource.Count - 1 Then
+                    _historyIndex = -1
                     CType(txtAsk, TextBox).Text = ""
                 Else
-                    ' _ComboIndex 0 is the newest entry. With three entries, Down from -1 shows
+                    ' _historyIndex 0 is the newest entry. With three entries, Down from -1 shows
                     ' entry 2, then entry 1. A Down past the oldest goes back to -1 and empties
                     ' the box.
-                    CType(txtAsk, TextBox).Text = txtAsk.AutoCompleteCustomSource(txtAsk.AutoCompleteCustomSource.Count - 1 - _ComboIndex)
+                    CType(txtAsk, TextBox).Text = txtAsk.AutoCompleteCustomSource(txtAsk.AutoCompleteCustomSource.Count - 1 - _historyIndex)
 
                     txtAsk.SelectionStart = 0
                     txtAsk.SelectionLength = CType(txtAsk, TextBox).Text.Length
                 End If
             Case Keys.Up
-                _ComboIndex -= 1
-                If _ComboIndex <= -1 Then
-                    _ComboIndex = -1
+                _historyIndex -= 1
+                If _historyIndex <= -1 Then
+                    _historyIndex = -1
                     CType(txtAsk, TextBox).Text = ""
                 Else
-                    CType(txtAsk, TextBox).Text = txtAsk.AutoCompleteCustomSource(txtAsk.AutoCompleteCustomSource.Count - 1 - _ComboIndex)
+                    CType(txtAsk, TextBox).Text = txtAsk.AutoCompleteCustomSource(txtAsk.AutoCompleteCustomSource.Count - 1 - _historyIndex)
                     txtAsk.SelectionStart = 0
                     txtAsk.SelectionLength = CType(txtAsk, TextBox).Text.Length
                 End If
@@ -679,8 +679,8 @@ tryagain:
     Private Sub btnInfo_MouseClick(sender As Object, e As MouseEventArgs) Handles btnInfo.MouseClick
 
         pnlMenu.Visible = False
-        Using framboise As New frmAbout
-            Select Case framboise.ShowDialog(Me)
+        Using aboutDialog As New frmAbout
+            Select Case aboutDialog.ShowDialog(Me)
                 Case DialogResult.OK
 
             End Select
@@ -701,8 +701,8 @@ tryagain:
 
     Private Sub picCustomize_Click(sender As Object, e As EventArgs) Handles picCustomize.Click
 
-        Using salmon As New frmCustomize
-            salmon.ShowDialog(Me)
+        Using customizeDialog As New frmCustomize
+            customizeDialog.ShowDialog(Me)
             ' Runs whatever the dialog returns.
             RefreshUser()
         End Using

@@ -64,7 +64,7 @@ Public Class frmSettings
         ' This flag stops tbrCensor_ValueChanged from editing the word list while the slider only
         ' shows the test result.
         _setCensor = True
-        If My.Forms.Form1.xxx.TextContainsProfanity(TextBoxEx1.Text) Then
+        If My.Forms.Form1.wordFilter.TextContainsProfanity(TextBoxEx1.Text) Then
             tbrCensor.Value = -1
         Else
             tbrCensor.Value = 0

@@ -105,7 +105,7 @@ Public Class DialogTests
         Assert.Equal({0.7F, 0.5F, -1.5F, 0.25F}, {Settings.Temp, Settings.Top_P, Settings.presensePenalty, Settings.frequencyPenalty})
         Assert.Equal("model-2", Settings.GPTModel)
         Assert.False(Settings.ChatLogging)
-        Assert.True(Main.xxx.TextContainsProfanity("darn it"))
+        Assert.True(Main.wordFilter.TextContainsProfanity("darn it"))
 
         Dim shownAsBad As Integer
         OnDialog(Of frmSettings)(
@@ -119,7 +119,7 @@ Public Class DialogTests
 
         Assert.Equal(-1, shownAsBad)
         Assert.Empty(Settings.Bad_words)
-        Assert.False(Main.xxx.TextContainsProfanity("darn it"))
+        Assert.False(Main.wordFilter.TextContainsProfanity("darn it"))
     End Sub
 
     <Fact>
