@@ -5,7 +5,7 @@ Public Class ChatBoxMessage
     Public Sub New()
         MyBase.New()
         InitializeComponent()
-        pnlMessage.AutoAdjustHeight = _aAdjust
+        pnlMessage.AutoAdjustHeight = _autoAdjustHeight
         SetStyle(ControlStyles.UserPaint Or ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
         SetStyle(ControlStyles.SupportsTransparentBackColor, True)
     End Sub
@@ -189,7 +189,7 @@ Public Class ChatBoxMessage
 
     End Sub
 
-    Private Sub _Click(sender As Object, e As EventArgs) Handles TableLayoutPanel1.Click, picId.Click, Label1.Click, pnlMessage.Click
+    Private Sub picId_Click(sender As Object, e As EventArgs) Handles TableLayoutPanel1.Click, picId.Click, Label1.Click, pnlMessage.Click
         OnClick(e)
     End Sub
 
@@ -208,13 +208,13 @@ Public Class ChatBoxMessage
         End Set
     End Property
 
-    Dim _aAdjust As Boolean = True
+    Dim _autoAdjustHeight As Boolean = True
     Public Property AutoAdjustHeight As Boolean
         Get
-            Return _aAdjust
+            Return _autoAdjustHeight
         End Get
         Set(value As Boolean)
-            _aAdjust = value
+            _autoAdjustHeight = value
             pnlMessage.AutoAdjustHeight = value
         End Set
     End Property

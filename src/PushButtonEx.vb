@@ -83,7 +83,7 @@ Public Class PushButtonEx
         End Set
     End Property
 
-    Dim _overrrideText As String = Nothing
+    Dim _displayText As String = Nothing
     Public Overrides Property BackColor As Color
         Get
             If IsHot Then
@@ -151,7 +151,7 @@ Public Class PushButtonEx
             ' even if the action changes the list. Only the button's MouseClick is skipped here.
             Dim idx = SubItemIndex
             SubItemIndex = -1
-            SubItems(idx).PerformCLick(e)
+            SubItems(idx).PerformClick(e)
         Else
             MyBase.OnMouseClick(e)
         End If
@@ -173,10 +173,10 @@ Public Class PushButtonEx
 
     Property DisplayText As String
         Get
-            Return _overrrideText
+            Return _displayText
         End Get
         Set(value As String)
-            _overrrideText = value
+            _displayText = value
             Invalidate()
         End Set
     End Property
@@ -253,7 +253,7 @@ Public Class PushButtonEx
         If txtEdit.Visible = False Then
             Using fBrush = New SolidBrush(ForeColor)
                 ' DisplayText wins only when it is non-empty. Nothing or "" falls back to Text.
-                Dim drawvalue = If(String.IsNullOrEmpty(_overrrideText), Text, _overrrideText)
+                Dim drawvalue = If(String.IsNullOrEmpty(_displayText), Text, _displayText)
                 e.Graphics.DrawString(drawvalue, Font, fBrush, TextDisplayRect, sf)
             End Using
         End If

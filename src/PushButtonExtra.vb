@@ -173,7 +173,7 @@ Public Class PushButtonExtra
     ''' Only this method runs the action, and OnClick does not call it. Without an action nothing
     ''' happens.
     ''' </summary>
-    Sub PerformCLick(e As MouseEventArgs)
+    Sub PerformClick(e As MouseEventArgs)
         If _OnClick IsNot Nothing Then
             _OnClick(Me, e)
         End If
