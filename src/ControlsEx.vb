@@ -136,7 +136,7 @@ Public Class RoundedRect
         End Get
         Set(ByVal value As ContentAlignment)
             ' A value outside these nine cases leaves the current alignment unchanged.
-            Select Case CType(value, ContentAlignment)
+            Select Case value
                 Case ContentAlignment.BottomCenter
                     _sf.Alignment = StringAlignment.Center
                     _sf.LineAlignment = StringAlignment.Far
@@ -349,7 +349,7 @@ Public Class RoundedRect
             ' Alpha grows by a step that itself grows by rInc, so the final alpha is intensity *
             ' (radius - 1) / radius. With 100 and 20, rInc = 100 / 20 / 10 = 0.5 and the last pen
             ' gets alpha 95. An intensity above about 255 makes Color.FromArgb throw.
-            Dim rInc As Double = ((intensity / radius / CType(CDec(radius) / 2D, Double)))
+            Dim rInc As Double = intensity / radius / (radius / 2)
 
             Dim i = radius
             Do While i >= 0

@@ -3,7 +3,7 @@ Imports cgpt.ChatGPT.Net.DTO.ChatGPT
 
 Public Class Form1
     Friend bot As ChatGPT.Net.ChatGpt
-    Friend wordFilter As Censor = New Censor(My.Settings.Bad_words.Cast(Of Object).Select(Function(a) CStr(a)).ToList)
+    Friend wordFilter As Censor = New Censor(My.Settings.Bad_words.Cast(Of String).ToList)
 
     Friend useMyName As String = "Me"
     Friend useAIName As String = "ChatGPT"
@@ -83,7 +83,7 @@ Public Class Form1
         Dim list As New List(Of ChatGptConversation)
         ' Saved in sidebar order, which Login restores. Conversations with no messages are left
         ' out.
-        For Each x In flowConversations.Controls.Cast(Of Object).Select(Function(a) CType(a, PushButtonEx)).Select(Function(a) bot.GetConversation(a.Tag.id))
+        For Each x In flowConversations.Controls.Cast(Of PushButtonEx).Select(Function(a) bot.GetConversation(a.Tag.id))
             If x.Messages.Count <> 0 Then
                 list.Add(x)
             End If
@@ -457,7 +457,7 @@ Public Class Form1
                 Case DialogResult.Yes, DialogResult.OK
                     ' Rebuilt so a changed bad-word list applies at once; the instance built at
                     ' startup keeps the old list.
-                    wordFilter = New Censor(My.Settings.Bad_words.Cast(Of Object).Select(Function(a) CType(a, String)).ToList)
+                    wordFilter = New Censor(My.Settings.Bad_words.Cast(Of String).ToList)
             End Select
         End Using
 
@@ -638,25 +638,25 @@ tryagain:
                 _historyIndex += 1
                 If _historyIndex > txtAsk.AutoCompleteCustomSource.Count - 1 Then
                     _historyIndex = -1
-                    CType(txtAsk, TextBox).Text = ""
+                    txtAsk.Text = ""
                 Else
                     ' _historyIndex 0 is the newest entry. With three entries, Down from -1 shows
                     ' entry 2, then entry 1. A Down past the oldest goes back to -1 and empties
                     ' the box.
-                    CType(txtAsk, TextBox).Text = txtAsk.AutoCompleteCustomSource(txtAsk.AutoCompleteCustomSource.Count - 1 - _historyIndex)
+                    txtAsk.Text = txtAsk.AutoCompleteCustomSource(txtAsk.AutoCompleteCustomSource.Count - 1 - _historyIndex)
 
                     txtAsk.SelectionStart = 0
-                    txtAsk.SelectionLength = CType(txtAsk, TextBox).Text.Length
+                    txtAsk.SelectionLength = txtAsk.Text.Length
                 End If
             Case Keys.Up
                 _historyIndex -= 1
                 If _historyIndex <= -1 Then
                     _historyIndex = -1
-                    CType(txtAsk, TextBox).Text = ""
+                    txtAsk.Text = ""
                 Else
-                    CType(txtAsk, TextBox).Text = txtAsk.AutoCompleteCustomSource(txtAsk.AutoCompleteCustomSource.Count - 1 - _historyIndex)
+                    txtAsk.Text = txtAsk.AutoCompleteCustomSource(txtAsk.AutoCompleteCustomSource.Count - 1 - _historyIndex)
                     txtAsk.SelectionStart = 0
-                    txtAsk.SelectionLength = CType(txtAsk, TextBox).Text.Length
+                    txtAsk.SelectionLength = txtAsk.Text.Length
                 End If
 
             Case Keys.Enter
